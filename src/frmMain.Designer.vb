@@ -145,7 +145,7 @@
 		Me.Line2.TabIndex = 9
 		Me.AcceptButton = Me.OKButton
 		Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 16.0!)
-		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
 		Me.BackColor = System.Drawing.SystemColors.Control
 		Me.CancelButton = Me.CancelButton_Renamed
 		Me.ClientSize = New System.Drawing.Size(517, 357)

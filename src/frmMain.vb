@@ -137,7 +137,7 @@ Friend Class frmMain
 
                     txtCurrent.Text = GetUserTextFromDotName(strValue)
                     txtCurrent.ReadOnly = True
-                    txtCurrent.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                    txtCurrent.BackColor = System.Drawing.SystemColors.Control
 
                     For Each strName In m_strDotNameArray
 

@@ -21,6 +21,7 @@ Public Class DialogTests
                     Assert.Equal(New Drawing.Point(.Left + (.Width - f.Width) \ 2, .Top + (.Height - f.Height) \ 2), f.Location)
                 End With
                 Assert.False(f.HelpButton)
+                Assert.Equal(New Drawing.Size(517, 357), f.ClientSize)
                 Assert.NotNull(f.Image1.Image)
                 Assert.Equal(Global.EditorLicensingMgr.My.Resources.icoForm.Size, f.Icon.Size)
                 f.Close()
@@ -37,6 +38,7 @@ Public Class DialogTests
                 Assert.Equal({"DNC SIM", "Editor SIM", "OtherLibrary.VEditorSIM", "VCNC BobCAD"}, f.cmbLicense.Items.Cast(Of String).OrderBy(Function(s) s))
                 Assert.Equal("DNC SIM", f.txtCurrent.Text)
                 Assert.True(f.txtCurrent.ReadOnly)
+                Assert.Equal(Drawing.SystemColors.Control.ToArgb, f.txtCurrent.BackColor.ToArgb)
                 Assert.Equal("DNC SIM", f.cmbLicense.SelectedItem)
                 f.Close()
             End Sub, m_messages)
