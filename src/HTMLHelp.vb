@@ -11,4 +11,13 @@ Module HTMLHelp
 
     End Sub
 
+    ''' <summary>
+    ''' Shows the dialog's help page, which ships beside the program, in the system's help viewer.
+    ''' </summary>
+    Public Sub ShowHelp(ByVal frm As Form)
+
+        Help.ShowHelp(frm, IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "EditorLicensingMgr.htm"))
+
+    End Sub
+
 End Module

@@ -162,6 +162,7 @@
 		Me.Cursor = System.Windows.Forms.Cursors.Default
 		Me.Font = New System.Drawing.Font("Arial", 8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
 		Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+		Me.KeyPreview = True
 		Me.Location = New System.Drawing.Point(2, 18)
 		Me.MaximizeBox = False
 		Me.MinimizeBox = False

@@ -56,6 +56,7 @@ Friend Class frmMain
 
     Private Sub HelpButton_Renamed_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles HelpButton_Renamed.Click
 
+        HTMLHelp.ShowHelp(Me)
 
     End Sub
 
@@ -91,6 +92,7 @@ Friend Class frmMain
         Dim Shift As Short = eventArgs.KeyData \ &H10000
 
         If KeyCode = System.Windows.Forms.Keys.F1 Then
+            HTMLHelp.ShowHelp(Me)
         End If
 
     End Sub

@@ -83,6 +83,26 @@ Public Class DialogTests
         Assert.Null(CurrentValue())
     End Sub
 
+    <Fact>
+    Public Sub HelpButtonAndF1HandTheHelpPageToTheViewer()
+        ' Mono's Help.ShowHelp starts MONO_HELP_VIEWER with the page: here a script that logs it.
+        Dim strLog As String = IO.Path.GetTempFileName()
+        Dim strViewer As String = strLog & ".sh"
+        IO.File.WriteAllText(strViewer, "#!/bin/sh" & vbLf & "echo ""$1"" >> " & strLog & vbLf)
+        Process.Start("chmod", "+x " & strViewer).WaitForExit()
+        Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", strViewer)
+        SetProviders("", "PVEditorSIMLibrary.VEditorSIM")
+        Assert.True(RunProgram(
+            Sub(f)
+                f.HelpButton_Renamed.PerformClick()
+                Process.Start("xdotool", "key F1 Escape")
+            End Sub, m_messages))
+        Threading.Thread.Sleep(500)
+        Dim strPages() As String = IO.File.ReadAllLines(strLog)
+        Assert.Equal(2, strPages.Length)
+        Assert.All(strPages, Sub(p) Assert.True(IO.File.Exists(p) AndAlso p.EndsWith("EditorLicensingMgr.htm")))
+    End Sub
+
     <Theory>
     <InlineData(False)>
     <InlineData(True)>
