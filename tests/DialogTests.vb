@@ -97,7 +97,7 @@ Public Class DialogTests
                 f.HelpButton_Renamed.PerformClick()
                 Process.Start("xdotool", "key F1 Escape")
             End Sub, m_messages))
-        Threading.Thread.Sleep(500)
+        Threading.Thread.Sleep(1000)
         Dim strPages() As String = IO.File.ReadAllLines(strLog)
         Assert.Equal(2, strPages.Length)
         Assert.All(strPages, Sub(p) Assert.True(IO.File.Exists(p) AndAlso p.EndsWith("EditorLicensingMgr.htm")))
