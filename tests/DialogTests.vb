@@ -8,6 +8,9 @@ Public Class DialogTests
 
     Private ReadOnly m_messages As New List(Of String)
 
+    ' Editor SIM is current (registered twice); VCNC SIM is the other choice.
+    Private Shared ReadOnly m_editorCurrentVcncOther() As String = {"", "PVEditorSIMLibrary.VEditorSIM", "a", "PVEditorSIMLibrary.VEditorSIM", "b", "PVVCNCSIMLibrary.VEditorSIM"}
+
     <Fact>
     Public Sub StartShowsCentredDialogWithStringsAndArt()
         SetProviders("", "PVEditorSIMLibrary.VEditorSIM")
@@ -55,7 +58,7 @@ Public Class DialogTests
 
     <Fact>
     Public Sub OkSavesTheOtherProviderAndCloses()
-        SetProviders("", "PVEditorSIMLibrary.VEditorSIM", "a", "PVEditorSIMLibrary.VEditorSIM", "b", "PVVCNCSIMLibrary.VEditorSIM")
+        SetProviders(m_editorCurrentVcncOther)
         Assert.True(RunProgram(
             Sub(f)
                 f.cmbLicense.SelectedItem = "VCNC SIM"
@@ -66,7 +69,7 @@ Public Class DialogTests
 
     <Fact>
     Public Sub OkWithTheSameProviderClosesWithoutWriting()
-        SetProviders("", "PVEditorSIMLibrary.VEditorSIM", "a", "PVEditorSIMLibrary.VEditorSIM", "b", "PVVCNCSIMLibrary.VEditorSIM")
+        SetProviders(m_editorCurrentVcncOther)
         Assert.True(RunProgram(
             Sub(f)
                 Registry.LocalMachine.OpenSubKey(KEY, True).DeleteValue("")
@@ -107,7 +110,7 @@ Public Class DialogTests
     <InlineData(False)>
     <InlineData(True)>
     Public Sub CancelClosesWithoutWriting(ByVal byEscape As Boolean)
-        SetProviders("", "PVEditorSIMLibrary.VEditorSIM", "a", "PVEditorSIMLibrary.VEditorSIM", "b", "PVVCNCSIMLibrary.VEditorSIM")
+        SetProviders(m_editorCurrentVcncOther)
         Assert.True(RunProgram(
             Sub(f)
                 f.cmbLicense.SelectedItem = "VCNC SIM"
