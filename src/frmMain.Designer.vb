@@ -19,8 +19,8 @@
 	Public ToolTip1 As System.Windows.Forms.ToolTip
 	Public WithEvents txtCurrent As System.Windows.Forms.TextBox
 	Public WithEvents cmbLicense As System.Windows.Forms.ComboBox
-    Public WithEvents HelpButton_Renamed As System.Windows.Forms.Button
-    Public WithEvents CancelButton_Renamed As System.Windows.Forms.Button
+    Public WithEvents cmdHelp As System.Windows.Forms.Button
+    Public WithEvents cmdCancel As System.Windows.Forms.Button
     Public WithEvents OKButton As System.Windows.Forms.Button
     Public WithEvents lblCurrent As System.Windows.Forms.Label
     Public WithEvents lblLicense As System.Windows.Forms.Label
@@ -37,8 +37,8 @@
 		Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
 		Me.txtCurrent = New System.Windows.Forms.TextBox
 		Me.cmbLicense = New System.Windows.Forms.ComboBox
-		Me.HelpButton_Renamed = New System.Windows.Forms.Button
-		Me.CancelButton_Renamed = New System.Windows.Forms.Button
+		Me.cmdHelp = New System.Windows.Forms.Button
+		Me.cmdCancel = New System.Windows.Forms.Button
 		Me.OKButton = New System.Windows.Forms.Button
 		Me.lblCurrent = New System.Windows.Forms.Label
 		Me.lblLicense = New System.Windows.Forms.Label
@@ -69,29 +69,29 @@
 		Me.cmbLicense.RightToLeft = System.Windows.Forms.RightToLeft.No
 		Me.cmbLicense.Size = New System.Drawing.Size(267, 24)
 		Me.cmbLicense.TabIndex = 1
-		Me.HelpButton_Renamed.BackColor = System.Drawing.SystemColors.Control
-		Me.HelpButton_Renamed.Cursor = System.Windows.Forms.Cursors.Default
-		Me.HelpButton_Renamed.Font = New System.Drawing.Font("Arial", 8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-		Me.HelpButton_Renamed.ForeColor = System.Drawing.SystemColors.ControlText
-		Me.HelpButton_Renamed.Location = New System.Drawing.Point(8, 324)
-		Me.HelpButton_Renamed.Name = "HelpButton_Renamed"
-		Me.HelpButton_Renamed.RightToLeft = System.Windows.Forms.RightToLeft.No
-		Me.HelpButton_Renamed.Size = New System.Drawing.Size(73, 21)
-		Me.HelpButton_Renamed.TabIndex = 4
-		Me.HelpButton_Renamed.Text = "&help"
-		Me.HelpButton_Renamed.UseVisualStyleBackColor = False
-		Me.CancelButton_Renamed.BackColor = System.Drawing.SystemColors.Control
-		Me.CancelButton_Renamed.Cursor = System.Windows.Forms.Cursors.Default
-		Me.CancelButton_Renamed.DialogResult = System.Windows.Forms.DialogResult.Cancel
-		Me.CancelButton_Renamed.Font = New System.Drawing.Font("Arial", 8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-		Me.CancelButton_Renamed.ForeColor = System.Drawing.SystemColors.ControlText
-		Me.CancelButton_Renamed.Location = New System.Drawing.Point(438, 324)
-		Me.CancelButton_Renamed.Name = "CancelButton_Renamed"
-		Me.CancelButton_Renamed.RightToLeft = System.Windows.Forms.RightToLeft.No
-		Me.CancelButton_Renamed.Size = New System.Drawing.Size(73, 21)
-		Me.CancelButton_Renamed.TabIndex = 6
-		Me.CancelButton_Renamed.Text = "&cancel"
-		Me.CancelButton_Renamed.UseVisualStyleBackColor = False
+		Me.cmdHelp.BackColor = System.Drawing.SystemColors.Control
+		Me.cmdHelp.Cursor = System.Windows.Forms.Cursors.Default
+		Me.cmdHelp.Font = New System.Drawing.Font("Arial", 8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.cmdHelp.ForeColor = System.Drawing.SystemColors.ControlText
+		Me.cmdHelp.Location = New System.Drawing.Point(8, 324)
+		Me.cmdHelp.Name = "cmdHelp"
+		Me.cmdHelp.RightToLeft = System.Windows.Forms.RightToLeft.No
+		Me.cmdHelp.Size = New System.Drawing.Size(73, 21)
+		Me.cmdHelp.TabIndex = 4
+		Me.cmdHelp.Text = "&help"
+		Me.cmdHelp.UseVisualStyleBackColor = False
+		Me.cmdCancel.BackColor = System.Drawing.SystemColors.Control
+		Me.cmdCancel.Cursor = System.Windows.Forms.Cursors.Default
+		Me.cmdCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
+		Me.cmdCancel.Font = New System.Drawing.Font("Arial", 8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.cmdCancel.ForeColor = System.Drawing.SystemColors.ControlText
+		Me.cmdCancel.Location = New System.Drawing.Point(438, 324)
+		Me.cmdCancel.Name = "cmdCancel"
+		Me.cmdCancel.RightToLeft = System.Windows.Forms.RightToLeft.No
+		Me.cmdCancel.Size = New System.Drawing.Size(73, 21)
+		Me.cmdCancel.TabIndex = 6
+		Me.cmdCancel.Text = "&cancel"
+		Me.cmdCancel.UseVisualStyleBackColor = False
 		Me.OKButton.BackColor = System.Drawing.SystemColors.Control
 		Me.OKButton.Cursor = System.Windows.Forms.Cursors.Default
 		Me.OKButton.Font = New System.Drawing.Font("Arial", 8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -147,12 +147,12 @@
 		Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 16.0!)
 		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
 		Me.BackColor = System.Drawing.SystemColors.Control
-		Me.CancelButton = Me.CancelButton_Renamed
+		Me.CancelButton = Me.cmdCancel
 		Me.ClientSize = New System.Drawing.Size(517, 357)
 		Me.Controls.Add(txtCurrent)
 		Me.Controls.Add(cmbLicense)
-		Me.Controls.Add(HelpButton_Renamed)
-		Me.Controls.Add(CancelButton_Renamed)
+		Me.Controls.Add(cmdHelp)
+		Me.Controls.Add(cmdCancel)
 		Me.Controls.Add(OKButton)
 		Me.Controls.Add(lblCurrent)
 		Me.Controls.Add(lblLicense)

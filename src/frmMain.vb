@@ -23,13 +23,13 @@ Friend Class frmMain
         Text = LoadString(101, "", "", "", "", "", "", "")
         lblLicense.Text = LoadString(102, "", "", "", "", "", "", "")
         lblCurrent.Text = LoadString(107, "", "", "", "", "", "", "")
-        HelpButton_Renamed.Text = LoadString(103, "", "", "", "", "", "", "")
+        cmdHelp.Text = LoadString(103, "", "", "", "", "", "", "")
         OKButton.Text = LoadString(104, "", "", "", "", "", "", "")
-        CancelButton_Renamed.Text = LoadString(105, "", "", "", "", "", "", "")
+        cmdCancel.Text = LoadString(105, "", "", "", "", "", "", "")
 
     End Sub
 
-    Private Sub CancelButton_Renamed_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CancelButton_Renamed.Click
+    Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancel.Click
 
         Me.Close()
 
@@ -54,7 +54,7 @@ Friend Class frmMain
 
     End Sub
 
-    Private Sub HelpButton_Renamed_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles HelpButton_Renamed.Click
+    Private Sub cmdHelp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdHelp.Click
 
         HTMLHelp.ShowHelp(Me)
 

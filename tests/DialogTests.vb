@@ -19,7 +19,7 @@ Public Class DialogTests
                 Assert.Equal("Editor Licensing Manager", f.Text)
                 Assert.Equal("Select a license:", f.lblLicense.Text)
                 Assert.Equal("Current license:", f.lblCurrent.Text)
-                Assert.Equal({"&Help", "&OK", "&Cancel"}, {f.HelpButton_Renamed.Text, f.OKButton.Text, f.CancelButton_Renamed.Text})
+                Assert.Equal({"&Help", "&OK", "&Cancel"}, {f.cmdHelp.Text, f.OKButton.Text, f.cmdCancel.Text})
                 With Screen.PrimaryScreen.WorkingArea
                     Assert.Equal(New Drawing.Point(.Left + (.Width - f.Width) \ 2, .Top + (.Height - f.Height) \ 2), f.Location)
                 End With
@@ -97,7 +97,7 @@ Public Class DialogTests
         SetProviders("", "PVEditorSIMLibrary.VEditorSIM")
         Assert.True(RunProgram(
             Sub(f)
-                f.HelpButton_Renamed.PerformClick()
+                f.cmdHelp.PerformClick()
                 Process.Start("xdotool", "key F1 Escape")
             End Sub, m_messages))
         Threading.Thread.Sleep(1000)
@@ -114,7 +114,7 @@ Public Class DialogTests
         Assert.True(RunProgram(
             Sub(f)
                 f.cmbLicense.SelectedItem = "VCNC SIM"
-                If byEscape Then Process.Start("xdotool", "key Escape") Else f.CancelButton_Renamed.PerformClick()
+                If byEscape Then Process.Start("xdotool", "key Escape") Else f.cmdCancel.PerformClick()
             End Sub, m_messages))
         Assert.Equal("PVEditorSIMLibrary.VEditorSIM", CurrentValue())
         Assert.Empty(m_messages)
