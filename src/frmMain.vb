@@ -88,10 +88,7 @@ Friend Class frmMain
 
     Private Sub frmMain_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
 
-        Dim KeyCode As Short = eventArgs.KeyCode
-        Dim Shift As Short = eventArgs.KeyData \ &H10000
-
-        If KeyCode = System.Windows.Forms.Keys.F1 Then
+        If eventArgs.KeyCode = System.Windows.Forms.Keys.F1 Then
             HTMLHelp.ShowHelp(Me)
         End If
 
