@@ -46,7 +46,7 @@ Friend Class frmMain
         Else
             If Not m_bActivatedAtLeastOnce Then
                 m_bActivatedAtLeastOnce = True
-                PMsgBox(LoadString(106, "", "", "", "", "", "", ""), 0)
+                PMsgBox(LoadString(106, "", "", "", "", "", "", ""), MsgBoxStyle.OKOnly)
             End If 'NOT m_bActivatedAtLeastOnce
             m_bActivatedAtLeastOnce = True
             Me.Close()
@@ -67,7 +67,7 @@ Friend Class frmMain
         ' No selection means the current value matched no listed provider and the user picked
         ' none.
         If cmbLicense.SelectedIndex = -1 Then
-            PMsgBox(LoadString(113, "", "", "", "", "", "", ""), 0)
+            PMsgBox(LoadString(113, "", "", "", "", "", "", ""), MsgBoxStyle.OKOnly)
         Else
             ' Writes only when the choice differs from the saved one. The value goes into the
             ' key's unnamed default value, the same one LoadComboBox reads.
