@@ -14,7 +14,7 @@ Friend Class CRegSettings
             Return strDefault
         End If
 
-        GetMachineStringValue = CType(iKey.GetValue(strValueName, strDefault), String)
+        GetMachineStringValue = iKey.GetValue(strValueName, strDefault)
         iKey.Close()
 
     End Function

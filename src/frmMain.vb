@@ -187,17 +187,17 @@ Friend Class frmMain
             ' The array is sized to the number of value names before duplicates are dropped, so
             ' its tail stays Nothing. For example, 4 names holding 3 distinct values leave one
             ' empty slot, which readers must skip.
-            m_strDotNameArray = CType(Array.CreateInstance(GetType(String), strValueNames.Length), String())
+            ReDim m_strDotNameArray(strValueNames.Length - 1)
 
             For Each strName In strValueNames
 
-                strValue = CType(iKey.GetValue(strName), String)
+                strValue = iKey.GetValue(strName)
 
                 ' When the key's unnamed default value is set, it is among the enumerated names,
                 ' so the saved choice would otherwise be listed twice.
                 If ValueIsUnique(strValue) Then
-                    m_strDotNameArray.SetValue(strValue, intIndex)
-                    intIndex = (intIndex + 1)
+                    m_strDotNameArray(intIndex) = strValue
+                    intIndex += 1
                 End If
 
             Next 'strName
