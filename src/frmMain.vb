@@ -124,9 +124,9 @@ Friend Class frmMain
     Private Sub LoadComboBox()
 
         Dim strValue As String
-        Dim strMsg As String
+        Dim strUserText As String
         Dim strName As String
-        Dim intIndex2 As Integer
+        Dim intIndex As Integer
 
         If PopulateDotNames() Then
             If m_strDotNameArray.Length > 0 Then
@@ -143,14 +143,14 @@ Friend Class frmMain
                         ' Skips the unused trailing slots left by duplicate values.
                         If Not strName Is Nothing Then
 
-                            strMsg = GetUserTextFromDotName(strName)
+                            strUserText = GetUserTextFromDotName(strName)
 
-                            intIndex2 = cmbLicense.Items.Add(strMsg)
+                            intIndex = cmbLicense.Items.Add(strUserText)
 
                             ' Matching is by display text. If the saved value is not among the
                             ' listed providers, nothing is selected and OK refuses to save.
-                            If strMsg = txtCurrent.Text Then
-                                cmbLicense.SelectedIndex = intIndex2
+                            If strUserText = txtCurrent.Text Then
+                                cmbLicense.SelectedIndex = intIndex
                             End If
 
                         End If
