@@ -6,8 +6,6 @@ Imports System.Windows.Forms
 Friend Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Const REGISTRY_KEY_BUFFER_SIZE As Short = 1024
-
     '------- object-level vars
 
     Private m_strDotNameArray() As String
